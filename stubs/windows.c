@@ -63,10 +63,8 @@ int ExitWindowsEx(int flags, int reserved)
     FILE *log;
     if ((flags & (EWX_SHUTDOWN | EWX_REBOOT | EWX_POWEROFF)) && !shutdown_enabled)
         return 0;
-    if (!path)
-        return printf("%d\n", flags) > 0 && fflush(stdout) == 0;
-    if (!(log = fopen(path, "a")))
+    if (!(log = path ? fopen(path, "a") : stdout))
         return 0;
     fprintf(log, "%d\n", flags);
-    return fclose(log) == 0;
+    return (log == stdout ? fflush(log) : fclose(log)) == 0;
 }
