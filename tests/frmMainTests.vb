@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Windows.Forms
-Imports Xunit
-
 Public Class frmMainTests
     Implements IDisposable
 
