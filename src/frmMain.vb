@@ -7,6 +7,8 @@ Friend Class frmMain
 	
 	Private Declare Function GetCurrentProcess Lib "kernel32" () As Integer
 	
+	Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
+	
 	Private Declare Function OpenProcessToken Lib "advapi32" (ByVal ProcessHandle As Integer, ByVal DesiredAccess As Integer, ByRef TokenHandle As Integer) As Integer
 	
 	Private Declare Function LookupPrivilegeValue Lib "advapi32"  Alias "LookupPrivilegeValueA"(ByVal lpSystemName As String, ByVal lpName As String, ByRef lpLuid As LUID) As Integer
@@ -62,6 +64,7 @@ Friend Class frmMain
 		TokenPrivs.TheLuid = tmpLUID
 		TokenPrivs.Attributes = 2
 		Call AdjustTokenPrivileges(lToken, False, TokenPrivs, Len(PreviousPrivs), PreviousPrivs, lBufferNeeded)
+		Call CloseHandle(lToken)
 	End Sub
 	
 	Public Function shutdownWindowsOS(ByVal shutdownType As shutdownTypes) As Short

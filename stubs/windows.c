@@ -1,5 +1,5 @@
-/* Stand-in for the Windows calls that frmMain declares: ExitWindowsEx (user32), GetCurrentProcess
-   (kernel32), OpenProcessToken, LookupPrivilegeValueA and AdjustTokenPrivileges (advapi32).
+/* Stand-in for the Windows calls that frmMain declares: ExitWindowsEx (user32), GetCurrentProcess and
+   CloseHandle (kernel32), OpenProcessToken, LookupPrivilegeValueA and AdjustTokenPrivileges (advapi32).
    Windows' session and power management is not rebuilt: this ends no session and restarts nothing.
    It keeps the process token's shutdown privilege as Windows does, and ExitWindowsEx records each
    request that it accepts, its flags as a number, one line each: appended to the file that the
@@ -35,6 +35,14 @@ int OpenProcessToken(int process, int desired_access, int *token)
     token_access = grown;
     token_access[token_count++] = desired_access;
     *token = token_count;
+    return 1;
+}
+
+int CloseHandle(int handle)
+{
+    if (handle < 1 || handle > token_count)
+        return 0;
+    token_access[handle - 1] = 0; /* a closed token can adjust nothing */
     return 1;
 }
 
