@@ -71,9 +71,7 @@ Friend Class frmMain
 		' The shutdown privilege must be enabled before ExitWindowsEx, or shutdown and reboot are
 		' refused.
 		Call AdjustToken()
-		Dim Shutdown As Short
-		Shutdown = ExitWindowsEx(shutdownType, 0)
-		shutdownWindowsOS = Shutdown
+		shutdownWindowsOS = ExitWindowsEx(shutdownType, 0)
 	End Function
 
     Private Sub cmdExecute_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdExecute.Click
