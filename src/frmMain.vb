@@ -48,20 +48,16 @@ Friend Class frmMain
     End Sub
 	
 	Private Sub AdjustToken()
-		Dim lhwnd As Integer
 		Dim lToken As Integer
 		Dim TokenPrivs As TOKEN_PRIVILEGES
 		Dim PreviousPrivs As TOKEN_PRIVILEGES
 		Dim lBufferNeeded As Integer
-		Dim tmpLUID As LUID
 		
-		lhwnd = GetCurrentProcess()
 		' The access mask must allow adjusting privileges, or the AdjustTokenPrivileges call below
 		' has no effect.
-		Call OpenProcessToken(lhwnd, 40, lToken)
-		Call LookupPrivilegeValue("", "SeShutdownPrivilege", tmpLUID)
+		Call OpenProcessToken(GetCurrentProcess(), 40, lToken)
+		Call LookupPrivilegeValue("", "SeShutdownPrivilege", TokenPrivs.TheLuid)
 		TokenPrivs.PrivilegeCount = 1
-		TokenPrivs.TheLuid = tmpLUID
 		TokenPrivs.Attributes = 2
 		Call AdjustTokenPrivileges(lToken, False, TokenPrivs, Len(PreviousPrivs), PreviousPrivs, lBufferNeeded)
 		Call CloseHandle(lToken)
