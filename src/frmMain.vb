@@ -16,8 +16,8 @@ Friend Class frmMain
 	Private Declare Function AdjustTokenPrivileges Lib "advapi32" (ByVal TokenHandle As Integer, ByVal DisableAllPrivileges As Boolean, ByRef NewState As TOKEN_PRIVILEGES, ByVal BufferLength As Integer, ByRef PreviousState As TOKEN_PRIVILEGES, ByRef ReturnLength As Integer) As Integer
 	
 	Private Structure LUID
-		Dim UsedPart As Integer
-		Dim IgnoredForNowHigh32BitPart As Integer
+		Dim LowPart As Integer
+		Dim HighPart As Integer
 	End Structure
 	
 	''' <summary>
