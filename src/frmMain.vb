@@ -73,19 +73,19 @@ Friend Class frmMain
     Private Sub cmdExecute_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdExecute.Click
         ' If no option is checked, the click does nothing.
         If optReboot.Checked = True Then
-            If Not chkForce.CheckState = 0 Then
+            If Not chkForce.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 shutdownWindowsOS(shutdownTypes.Reboot + shutdownTypes.Force)
             Else
                 shutdownWindowsOS(shutdownTypes.Reboot)
             End If
         ElseIf optShutdown.Checked = True Then
-            If Not chkForce.CheckState = 0 Then
+            If Not chkForce.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 shutdownWindowsOS(shutdownTypes.Shutdown + shutdownTypes.Force)
             Else
                 shutdownWindowsOS(shutdownTypes.Shutdown)
             End If
         ElseIf optLogOff.Checked = True Then
-            If Not chkForce.CheckState = 0 Then
+            If Not chkForce.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 shutdownWindowsOS(shutdownTypes.Force)
             Else
                 shutdownWindowsOS(shutdownTypes.Logoff)
